@@ -1,0 +1,14 @@
+'-------------------------------------------------------------
+'--- USB-CUnet ライブラリ (usbcunet.dll) の宣言
+'-------------------------------------------------------------
+Module UsbCunet
+    Declare Function cunet_usb_open Lib "usbcunet.dll" () As Integer
+    Declare Function cunet_init Lib "usbcunet.dll" (ByVal a As Integer, ByVal b As Integer, ByVal c As Integer) As Integer
+    Declare Function cunet_chk_run Lib "usbcunet.dll" () As Integer
+    Declare Function cunet_poke Lib "usbcunet.dll" (ByVal address As Integer, ByVal value As Integer) As Integer
+    Declare Function cunet_fw_ver Lib "usbcunet.dll" () As Integer
+    Declare Function cunet_dll_ver Lib "usbcunet.dll" () As Integer
+    Declare Function cunet_in Lib "usbcunet.dll" (ByVal address As Integer, ByVal bytes As Integer) As Integer
+    Declare Function cunet_on Lib "usbcunet.dll" (ByVal address As Integer) As Integer
+    Declare Function cunet_off Lib "usbcunet.dll" (ByVal address As Integer) As Integer
+End Module
