@@ -1,13 +1,18 @@
-# Builds the program and the tests.
+# Builds the program and the tests, with the stand-in USB-CUnet library (stubs/usbcunet) beside each.
 OUT = src/bin/Debug/net48
+TESTS_OUT = tests/bin/Debug/net48
+SWITCHES = switches.txt
 
 build:
 	dotnet build tests
+	gcc -shared -fPIC -Wall -o $(OUT)/libusbcunet.so stubs/usbcunet/usbcunet.c -lpthread
+	cp $(OUT)/libusbcunet.so $(TESTS_OUT)/
 
 test: build
 	xvfb-run -a dotnet test tests --no-build
 
 run: build
-	$(if $(DISPLAY),,xvfb-run -a) mono $(OUT)/CunetCUIOSwBox3.exe
+	test -f $(SWITCHES) || echo 0000 > $(SWITCHES)
+	CUNET_SWITCHES=$(abspath $(SWITCHES)) $(if $(DISPLAY),,xvfb-run -a) mono $(OUT)/CunetCUIOSwBox3.exe
 
 .PHONY: build test run
