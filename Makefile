@@ -2,6 +2,8 @@
 OUT = src/bin/Debug/net48
 TESTS_OUT = tests/bin/Debug/net48
 SWITCHES = switches.txt
+# -noreset: Xvfb otherwise resets when a client leaves, and Mono's next connection may then fail.
+XVFB = xvfb-run -a -s -noreset
 
 build:
 	dotnet build tests
@@ -9,10 +11,10 @@ build:
 	cp $(OUT)/libusbcunet.so $(TESTS_OUT)/
 
 test: build
-	xvfb-run -a dotnet test tests --no-build
+	$(XVFB) dotnet test tests --no-build
 
 run: build
 	test -f $(SWITCHES) || echo 0000 > $(SWITCHES)
-	CUNET_SWITCHES=$(abspath $(SWITCHES)) $(if $(DISPLAY),,xvfb-run -a) mono $(OUT)/CunetCUIOSwBox3.exe
+	CUNET_SWITCHES=$(abspath $(SWITCHES)) $(if $(DISPLAY),,$(XVFB)) mono $(OUT)/CunetCUIOSwBox3.exe
 
 .PHONY: build test run

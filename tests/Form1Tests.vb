@@ -36,7 +36,9 @@ Public Class Form1Tests
     End Sub
 
     Private Sub Switches(ByVal word As Integer)
-        IO.File.WriteAllText(switchFile, word.ToString("X4"))
+        ' Written aside and moved in, so the stand-in never reads a half-written file.
+        IO.File.WriteAllText(switchFile & ".new", word.ToString("X4"))
+        IO.File.Replace(switchFile & ".new", switchFile, Nothing)
     End Sub
 
     Private Function Lamp(ByVal address As Integer) As Boolean
@@ -143,6 +145,9 @@ Public Class Form1Tests
         Switches(0)
         WaitFor(Function() Not (Lamp(2048) Or Lamp(2049) Or Lamp(2050)))
 
+        ' As a person does it: the DSW is set before the select switch is pressed.
+        Switches(&H20)
+        WaitFor(Function() Text("Label_Dsw") = "2")
         Switches(&H28)
         WaitFor(Function() Text("Label_SelectSw") = "ON" AndAlso Text("Label_YellowCount") = "0")
         Pump(100)
