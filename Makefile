@@ -4,6 +4,7 @@ TESTS_OUT = tests/bin/Debug/net48
 SWITCHES = switches.txt
 # -noreset: Xvfb otherwise resets when a client leaves, and Mono's next connection may then fail.
 XVFB = xvfb-run -a -s -noreset
+export FONTCONFIG_FILE = $(CURDIR)/stubs/fonts/fonts.conf
 
 build:
 	dotnet build tests
