@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ' Drives Form1 as the program starts it, through the stand-in library (stubs/usbcunet): its buttons
 ' are clicked, switches are pressed by writing the switch file, and the lamps are read back.
 Public Class Form1Tests
