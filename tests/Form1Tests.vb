@@ -43,13 +43,13 @@ Public Class Form1Tests
         Return ((cunet_in(2006, 2) >> (address - 2048)) And 1) <> 0
     End Function
 
-    Private Function Worker(ByVal n As Integer) As ComponentModel.BackgroundWorker
-        Dim p = form.GetType().GetProperty("BackgroundWorker" & n, BindingFlags.NonPublic Or BindingFlags.Instance)
-        Return DirectCast(p.GetValue(form), ComponentModel.BackgroundWorker)
+    Private Function Workers() As IEnumerable(Of ComponentModel.BackgroundWorker)
+        Return Enumerable.Range(1, 5).Select(Function(n) DirectCast(form.GetType().GetProperty("BackgroundWorker" & n,
+            BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form), ComponentModel.BackgroundWorker))
     End Function
 
-    Private Function AnyWorkerBusy() As Boolean
-        Return Enumerable.Range(1, 5).Any(Function(n) Worker(n).IsBusy)
+    Private Function Counts() As String()
+        Return {Text("Label_GreenCount"), Text("Label_YellowCount"), Text("Label_RedCount")}
     End Function
 
     Private Sub Pump(ByVal milliseconds As Integer, Optional ByVal condition As Func(Of Boolean) = Nothing)
@@ -71,7 +71,7 @@ Public Class Form1Tests
         Assert.Equal("Start", Text("Button_Start"))
         Assert.False(Find(Of Panel)("Panel1").Enabled)
         Assert.Equal("", Find(Of StatusStrip)("StatusStrip1").Items(0).Text)
-        Assert.Equal({"0", "0", "0"}, {Text("Label_GreenCount"), Text("Label_YellowCount"), Text("Label_RedCount")})
+        Assert.Equal({"0", "0", "0"}, Counts())
     End Sub
 
     <Fact>
@@ -81,13 +81,13 @@ Public Class Form1Tests
         Assert.Equal("Stop", Text("Button_Start"))
         Assert.True(Find(Of Panel)("Panel1").Enabled)
         Assert.False(Find(Of ComboBox)("ComboBox_TimerInt").Enabled Or Find(Of ComboBox)("ComboBox_SwSleep").Enabled)
-        WaitFor(Function() Enumerable.Range(1, 5).All(Function(n) Worker(n).IsBusy))
+        WaitFor(Function() Workers().All(Function(w) w.IsBusy))
 
         Click("Button_Start")
         Assert.Equal("Start", Text("Button_Start"))
         Assert.False(Find(Of Panel)("Panel1").Enabled)
         Assert.True(Find(Of ComboBox)("ComboBox_TimerInt").Enabled And Find(Of ComboBox)("ComboBox_SwSleep").Enabled)
-        Assert.False(AnyWorkerBusy())
+        Assert.False(Workers().Any(Function(w) w.IsBusy))
     End Sub
 
     <Fact>
@@ -111,7 +111,7 @@ Public Class Form1Tests
         Assert.Equal("failed to open USB-CUnet", message)
         Assert.Equal("Start", Text("Button_Start"))
         Assert.False(Find(Of Panel)("Panel1").Enabled)
-        Assert.False(AnyWorkerBusy())
+        Assert.False(Workers().Any(Function(w) w.IsBusy))
     End Sub
 
     <Fact>
@@ -139,7 +139,7 @@ Public Class Form1Tests
         Switches(&H50)
         WaitFor(Function() Text("Label_Dsw") = "5" AndAlso Text("Label_SelectSw") = "OFF")
         Switches(&H7)
-        WaitFor(Function() Text("Label_GreenCount") = "1" AndAlso Text("Label_YellowCount") = "1" AndAlso Text("Label_RedCount") = "1")
+        WaitFor(Function() Counts().SequenceEqual({"1", "1", "1"}))
         Switches(0)
         WaitFor(Function() Not (Lamp(2048) Or Lamp(2049) Or Lamp(2050)))
 
@@ -149,12 +149,12 @@ Public Class Form1Tests
         Switches(&H28)
         WaitFor(Function() Text("Label_SelectSw") = "ON" AndAlso Text("Label_YellowCount") = "0")
         Pump(100)
-        Assert.Equal({"1", "0", "1"}, {Text("Label_GreenCount"), Text("Label_YellowCount"), Text("Label_RedCount")})
+        Assert.Equal({"1", "0", "1"}, Counts())
 
         Switches(0)
         WaitFor(Function() Text("Label_SelectSw") = "OFF")
         Switches(&H8)
-        WaitFor(Function() Text("Label_GreenCount") = "0" AndAlso Text("Label_YellowCount") = "0" AndAlso Text("Label_RedCount") = "0")
+        WaitFor(Function() Counts().SequenceEqual({"0", "0", "0"}))
     End Sub
 
     <Fact>
@@ -181,8 +181,8 @@ Public Class Form1Tests
     <Fact>
     Public Sub ClosingWhileRunningEndsTheWorkers()
         Click("Button_Start")
-        WaitFor(Function() Enumerable.Range(1, 5).All(Function(n) Worker(n).IsBusy))
+        WaitFor(Function() Workers().All(Function(w) w.IsBusy))
         form.Close()
-        Assert.False(AnyWorkerBusy())
+        Assert.False(Workers().Any(Function(w) w.IsBusy))
     End Sub
 End Class
