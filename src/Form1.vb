@@ -318,9 +318,11 @@ Public Class Form1
 
                 ' The count is taken once on the press. The release wait below keeps a held switch
                 ' from counting again.
-                Label_GreenSw.ForeColor = Color.Lime
+                Invoke(Sub()
+                           Label_GreenSw.ForeColor = Color.Lime
+                       End Sub)
                 cunet_on(2048)
-                GreenCount += 1
+                System.Threading.Interlocked.Increment(GreenCount)
                 Invoke(Sub()
                            Label_GreenCount.Text = GreenCount
                        End Sub)
@@ -333,7 +335,9 @@ Public Class Form1
                     System.Threading.Thread.Sleep(sw_sleep)
                 End While
 
-                Label_GreenSw.ForeColor = Color.Black
+                Invoke(Sub()
+                           Label_GreenSw.ForeColor = Color.Black
+                       End Sub)
                 cunet_off(2048)
             Loop
 
@@ -365,9 +369,11 @@ Public Class Form1
                     System.Threading.Thread.Sleep(sw_sleep)
                 End While
 
-                Label_YellowSw.ForeColor = Color.Orange
+                Invoke(Sub()
+                           Label_YellowSw.ForeColor = Color.Orange
+                       End Sub)
                 cunet_on(2049)
-                YellowCount += 1
+                System.Threading.Interlocked.Increment(YellowCount)
                 Invoke(Sub()
                            Label_YellowCount.Text = YellowCount
                        End Sub)
@@ -380,7 +386,9 @@ Public Class Form1
                     System.Threading.Thread.Sleep(sw_sleep)
                 End While
 
-                Label_YellowSw.ForeColor = Color.Black
+                Invoke(Sub()
+                           Label_YellowSw.ForeColor = Color.Black
+                       End Sub)
                 cunet_off(2049)
             Loop
 
@@ -412,9 +420,11 @@ Public Class Form1
                     System.Threading.Thread.Sleep(sw_sleep)
                 End While
 
-                Label_RedSw.ForeColor = Color.Red
+                Invoke(Sub()
+                           Label_RedSw.ForeColor = Color.Red
+                       End Sub)
                 cunet_on(2050)
-                RedCount += 1
+                System.Threading.Interlocked.Increment(RedCount)
                 Invoke(Sub()
                            Label_RedCount.Text = RedCount
                        End Sub)
@@ -427,7 +437,9 @@ Public Class Form1
                     System.Threading.Thread.Sleep(sw_sleep)
                 End While
 
-                Label_RedSw.ForeColor = Color.Black
+                Invoke(Sub()
+                           Label_RedSw.ForeColor = Color.Black
+                       End Sub)
                 cunet_off(2050)
             Loop
 
@@ -493,29 +505,31 @@ Public Class Form1
                            End Sub)
                 End If
 
-                If cu_on(2052) Then
-                    Label_Led1.ForeColor = Color.Aqua
-                Else
-                    Label_Led1.ForeColor = Color.Black
-                End If
+                Invoke(Sub()
+                           If cu_on(2052) Then
+                               Label_Led1.ForeColor = Color.Aqua
+                           Else
+                               Label_Led1.ForeColor = Color.Black
+                           End If
 
-                If cu_on(2053) Then
-                    Label_Led2.ForeColor = Color.Aqua
-                Else
-                    Label_Led2.ForeColor = Color.Black
-                End If
+                           If cu_on(2053) Then
+                               Label_Led2.ForeColor = Color.Aqua
+                           Else
+                               Label_Led2.ForeColor = Color.Black
+                           End If
 
-                If cu_on(2054) Then
-                    Label_Led3.ForeColor = Color.Aqua
-                Else
-                    Label_Led3.ForeColor = Color.Black
-                End If
+                           If cu_on(2054) Then
+                               Label_Led3.ForeColor = Color.Aqua
+                           Else
+                               Label_Led3.ForeColor = Color.Black
+                           End If
 
-                If cu_on(2051) Then
-                    Label_buzzer.ForeColor = Color.Red
-                Else
-                    Label_buzzer.ForeColor = Color.Black
-                End If
+                           If cu_on(2051) Then
+                               Label_buzzer.ForeColor = Color.Red
+                           Else
+                               Label_buzzer.ForeColor = Color.Black
+                           End If
+                       End Sub)
 
                 scanCount += 1 'LED4点滅用
 

@@ -9,6 +9,8 @@ Public Class Form1Tests
     Private ReadOnly form As New Cunet_CUIO_SwBox3.Form1()
 
     Public Sub New()
+        ' As under a debugger: a control touched off its own thread throws.
+        Control.CheckForIllegalCrossThreadCalls = True
         Switches(0)
         Environment.SetEnvironmentVariable("CUNET_SWITCHES", switchFile)
         form.Show()
