@@ -47,8 +47,8 @@ Public Class Form1
         Dim ret As Integer = cunet_usb_open() 'USB-Cunetオープン
 
         If Button_Start.Text = "Start" Then
-            Dim DefMaxThreads As Integer
-            Dim DefMinThreads As Integer
+            Dim DefWorkerThreads As Integer
+            Dim DefCompletionPortThreads As Integer
 
             If ret = 1 Then
                 cunet_init(&HFF, 0, 0) 'リセットする
@@ -69,13 +69,11 @@ Public Class Form1
                 ComboBox_TimerInt.Enabled = False
                 ComboBox_SwSleep.Enabled = False
 
-                ' The first out argument gets the worker-thread minimum and the second the
-                ' completion-port minimum, whatever the variable names say.
-                System.Threading.ThreadPool.GetMinThreads(DefMaxThreads, DefMinThreads)
+                System.Threading.ThreadPool.GetMinThreads(DefWorkerThreads, DefCompletionPortThreads)
                 ' Raises the pool's worker minimum to 5, one per BackgroundWorker, and keeps the
                 ' completion-port minimum. Each worker holds a pool thread in an endless loop, so
                 ' this lets all five start at once instead of waiting for the pool to add threads.
-                System.Threading.ThreadPool.SetMinThreads(5, DefMinThreads)
+                System.Threading.ThreadPool.SetMinThreads(5, DefCompletionPortThreads)
 
                 ' BackgroundWorker開始
                 BackgroundWorker1.WorkerSupportsCancellation = True
