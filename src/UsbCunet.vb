@@ -3,7 +3,7 @@
 '-------------------------------------------------------------
 Module UsbCunet
     Declare Function cunet_usb_open Lib "usbcunet.dll" () As Integer
-    Declare Function cunet_init Lib "usbcunet.dll" (ByVal a As Integer, ByVal b As Integer, ByVal c As Integer) As Integer
+    Declare Function cunet_init Lib "usbcunet.dll" (ByVal reset As Integer, ByVal start As Integer, ByVal stations As Integer) As Integer
     Declare Function cunet_chk_run Lib "usbcunet.dll" () As Integer
     Declare Function cunet_poke Lib "usbcunet.dll" (ByVal address As Integer, ByVal value As Integer) As Integer
     Declare Function cunet_fw_ver Lib "usbcunet.dll" () As Integer
