@@ -249,7 +249,6 @@ Public Class Form1
         Dim timerInt As Integer
         Dim i As Integer
         Dim tmp As Integer
-        Dim a As Integer
 
         'タイマーインターバル取得
         Invoke(Sub()
@@ -282,8 +281,8 @@ Public Class Form1
             out_bank(0) = tmp And &HFF
             out_bank(1) = (tmp >> 8) And &HFF
 
-            For a = 0 To 15
-                out_bit(a) = ((tmp >> a) And 1) <> 0
+            For i = 0 To 15
+                out_bit(i) = ((tmp >> i) And 1) <> 0
             Next
 
             'IO処理ここまで
